@@ -5,6 +5,7 @@ Namespace ASP
 
     Public Class tv_tvpharmacybilling_aspx
         Inherits Global.TV_TVPharmacyBilling
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
 
@@ -115,7 +116,7 @@ Namespace ASP
             parser.AddParsedSubObject(iconLink)
             jqueryUiLink = Me.__BuildControl__control5()
             parser.AddParsedSubObject(jqueryUiLink)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 424, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 93, True))
             jqueryUiLink2 = Me.__BuildControl__control6()
             parser.AddParsedSubObject(jqueryUiLink2)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    <script type=""text/javascript"" src=""../jqueryui/js/jquery.dataTables.js""></script>" & vbCrLf & "    <script src=""../jqueryui/js/Clock_Plug_in.min.js"" type=""text/javascript""></script>" & vbCrLf & "    "))
@@ -126,7 +127,7 @@ Namespace ASP
             parser.AddParsedSubObject(tickerStyleLink)
             themeLink = Me.__BuildControl__control9()
             parser.AddParsedSubObject(themeLink)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(424, 5660, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(93, 1400, True))
             Return head
         End Function
 
@@ -205,7 +206,7 @@ Namespace ASP
             div.TemplateControl = Me
             div.ID = "divItemSelection"
             CType(div, IAttributeAccessor).SetAttribute("class", "LGBorder")
-            CType(div, IAttributeAccessor).SetAttribute("style", "height: 500px;" & vbCrLf & "                        overflow: auto; margin-top: 15px; margin-right: 10px; margin-left: 5px; margin-top: 1%;" & vbCrLf & "                        border: none;")
+            CType(div, IAttributeAccessor).SetAttribute("style", "height: 500px;" & vbCrLf & "                        overflow: auto; margin-right: 10px; margin-left: 5px; margin-top: 1%;" & vbCrLf & "                        border: none;")
             Dim parser As IParserAccessor = div
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    "))
             Return div
@@ -274,7 +275,7 @@ Namespace ASP
             Dim refreshButton, addTokenButton As HtmlInputButton
             Dim slnosHidden, msgSlnoHidden As HtmlInputHidden
             Dim parser As IParserAccessor = __ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(6084, 520, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1493, 210, True))
             nameLabel = Me.__BuildControllblphcname()
             parser.AddParsedSubObject(nameLabel)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        <div class='divIconScreen'>" & vbCrLf & "                                            <img src='img/NewRegistration.png' style='' /><br />" & vbCrLf & "                                            "))
@@ -357,7 +358,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    "))
             manager = Me.__BuildControlScriptManger1()
             parser.AddParsedSubObject(manager)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(6604, 751, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1703, 15, True))
             progress = Me.__BuildControlUpdateProgess1()
             parser.AddParsedSubObject(progress)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        <div id=""KioskTablePBDiv"" class=""InnTable"" style=""padding: 0px; overflow: hidden;" & vbCrLf & "            height: 550px;"">" & vbCrLf & "            <img src=""img/KioskBackground.png"" id=""KioskBackImg"" />" & vbCrLf & "            "))

@@ -10,6 +10,19 @@ Public Class TV_TVPharmacyBilling
     Dim _TVDisplayBll As New TVDisplaySystemBLL
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        If (IsNothing(Session("UserCode")) Or IsNothing(Session("HoCode"))) AndAlso Not IsNothing(Request("verificationcode")) Then
+            If Len(Trim(Request("verificationcode"))) > 0 Then
+                Dim decryptstr As String = _genFun.GetDecriptData(Trim(Request("verificationcode")), "A")
+                Session("UserCode") = Trim(Left(decryptstr, 4))
+                Session("HoCode") = Trim(Right(decryptstr, 2))
+                If IsNothing(Session("UserCode")) OrElse IsNothing(Session("HoCode")) Then
+
+                    _genFun.RunScript(Me, "ShowError('Error','Failed to load from direct url');", True)
+                    Exit Sub
+                End If
+            End If
+        End If
+
         Dim HOcode As String = Session("HoCode")
         Dim strHOspeccific As OpParamDto = New OpParamDto()
         Dim objreg As New RegistrationBLL
@@ -26,19 +39,6 @@ Public Class TV_TVPharmacyBilling
                 clickdiv.InnerHtml = "Click Here<br />"
             End If
         End If
-        If (IsNothing(Session("UserCode")) Or IsNothing(Session("HoCode"))) AndAlso Not IsNothing(Request("verificationcode")) Then
-            If Len(Trim(Request("verificationcode"))) > 0 Then
-                Dim decryptstr As String = _genFun.GetDecriptData(Trim(Request("verificationcode")), "A")
-                Session("UserCode") = Trim(Left(decryptstr, 4))
-                Session("HoCode") = Trim(Right(decryptstr, 2))
-                If IsNothing(Session("UserCode")) OrElse IsNothing(Session("HoCode")) Then
-
-                    _genFun.RunScript(Me, "ShowError('Error','Failed to load from direct url');", True)
-                    Exit Sub
-                End If
-            End If
-        End If
-
         If Not Page.IsPostBack Then
             Try
                 CreateScroller()

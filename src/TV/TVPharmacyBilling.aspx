@@ -40,7 +40,7 @@
                 <input type="hidden" id="hdnPBCount" runat="server" />
     </div> </td> </tr> </tbody> </table>
     <div id="divItemSelection" runat="server" class="LGBorder" style="height: 500px;
-        overflow: auto; margin-top: 15px; margin-right: 10px; margin-left: 5px; margin-top: 1%;
+        overflow: auto; margin-right: 10px; margin-left: 5px; margin-top: 1%;
         border: none;">
     </div>
     <input type="button" id="btnrefreshs" style="display: none;" runat="server" />

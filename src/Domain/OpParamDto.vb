@@ -1,0 +1,6 @@
+Namespace Cylaza.Mediware.CAS.Domain
+
+    Public Class OpParamDto
+    End Class
+
+End Namespace
