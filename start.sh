@@ -44,7 +44,8 @@ key=$(printf A | md5sum | cut -c1-32)
 code=$(printf ADM101 | openssl enc -des-ede3 -K "$key${key:0:16}" -base64 -A | sed 's/+/%2B/g; s/\//%2F/g; s/=/%3D/g')
 url="http://127.0.0.1:8080/TV/TVPharmacyBilling.aspx?verificationcode=$code&phcname=Main%20Pharmacy&OUCode=PH01"
 for attempt in $(seq 60); do
-    curl -sf -o /dev/null "$url" && break
+    curl -sf -o /dev/null "$url" && { echo "Kiosk: $url"; exit 0; }
     sleep 1
 done
-echo "Kiosk: $url"
+echo "The site did not answer; see run/mono.log and run/nginx-error.log" >&2
+exit 1
